@@ -10,7 +10,7 @@ Public Class frm_EvtSet
     Public PutMasterlist As New PutMasterlist.PutMasterlist
     Public EditBukStartTime As New EditBukStartTime.EditBukStartTime
     Dim copyright As String = "copyright PRIBERIX SYSTEM SOLUTION"
-    Dim SysComPath As String = "C:\Fenvibex\Rk2AutoBackup\ini"
+    Dim SysComPath As String = "\Fenvibex\Rk2AutoBackup\ini"
     Dim BackupLogPath As String = "C:\Fenvibex\Rk2AutoBackup\Log"
     Dim Continuflag As String = ""
     Dim frmShowCompleted As Boolean = False
@@ -54,9 +54,9 @@ Public Class frm_EvtSet
     Public Sub Get_SystemCommon()
         ErrMsg2.Text = ""
         Try
-            ' If Systemcommon.ini is missing, the three folder fields stay blank and Continuflag
+            ' If SystemCommon.ini is missing, the three folder fields stay blank and Continuflag
             ' stays "". It becomes "OK" only after a successful read.
-            If File.Exists(SysComPath & "\Systemcommon.ini") Then
+            If File.Exists(SysComPath & "\SystemCommon.ini") Then
                 Call syscommon.Common(SysComPath)
                 System_Env_Folder = syscommon.sysenv
                 txb_envfolder.Text = System_Env_Folder
@@ -311,8 +311,8 @@ Public Class frm_EvtSet
     ''' </summary>
     Private Sub btn_Set_m_MouseClick(sender As Object, e As MouseEventArgs) Handles btn_Set_m.MouseClick
         Call Check_SetParam()
-        ' Put_SetParam runs only when ErrMsg2 was left empty by Check_SetParam.
-        If ErrMsg2.Text = "" Then
+        ' Put_SetParam runs only when ErrMsg1 and ErrMsg2 were left empty by Check_SetParam.
+        If ErrMsg1.Text = "" And ErrMsg2.Text = "" Then
             Call Put_SetParam()
         End If
     End Sub

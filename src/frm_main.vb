@@ -26,7 +26,7 @@ Public Class frm_main
 
     Dim copyright As String = "copyright PRIBERIX SYSTEM SOLUTION"
 
-    Dim SysComPath As String = "C:\Fenvibex\Rk2AutoBackup\ini"
+    Dim SysComPath As String = "\Fenvibex\Rk2AutoBackup\ini"
     Dim ConectionStringText As String
     Dim System_Ini_Folder As String = SysComPath
     Dim System_Env_Folder As String
@@ -543,7 +543,19 @@ Public Class frm_main
 
     End Sub
 
+    ''' <summary>
+    ''' The folders that a run copies must exist beforehand. A missing one shows in ErrMsg1 and
+    ''' sets "NG", which stops start-up before any run.
+    ''' </summary>
     Public Sub Check_BackupEnv()
+
+        For Each chkFolder As String In {StorageRootPath, System_data_Folder, System_Env_Folder, System_Log_Folder}
+            If Not Directory.Exists(chkFolder) Then
+                ErrMsg1.Text = "バックアップ対象のフォルダが存在しません：" & chkFolder
+                Continuflag = "NG"
+                Exit Sub
+            End If
+        Next
 
     End Sub
 
@@ -1065,7 +1077,7 @@ Public Class frm_main
     Public Sub BackupExecProc()
 
         '開始時刻
-        StartDD = Today.Day.ToString
+        StartDD = Today.Day.ToString().PadLeft(2, "0"c)
         BackupDDPath = BackUpRootPath & "\Backup" & StartDD
 
         Create_Backupini()
