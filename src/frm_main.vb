@@ -871,6 +871,8 @@ Public Class frm_main
 
             End While
 
+        Catch ex As ThreadAbortException
+            ' Mono ends this thread with an abort when the program exits: no message then.
         Catch ex As Exception
             MsgBox("BackgroundWorker1_DoWork" & vbCrLf &
                    ex.Message)
@@ -903,6 +905,8 @@ Public Class frm_main
 
             Putmasterlist.PutDBlist(AutoBackupRestartResponsePath, dt)
             Application.Restart()
+            ' Restart ends this process also where it is called off the UI thread (under Mono).
+            Environment.Exit(0)
 
         Catch ex As Exception
 
