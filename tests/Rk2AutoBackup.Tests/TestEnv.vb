@@ -149,3 +149,37 @@ Public Class WorkerWait
         Next
     End Sub
 End Class
+
+''' <summary>
+''' The tables that the SQL Server stand-in serves, as &lt;table&gt;.tsv files in its data folder
+''' (RK2_SQL_DATA, set where the stand-in is started). An empty cell is NULL.
+''' </summary>
+Public Module SqlTables
+
+    Public ReadOnly DocRegdb As String() = {
+        "tbl_TimeStamp	tbl_DocKind	tbl_登録者	tbl_アクセス権	tbl_保存期限	tbl_KeyItem1	tbl_KeyItem2	tbl_KeyItem3	tbl_KeyItem4	tbl_KeyItem5	tbl_KeyItem6	tbl_KeyItem7	tbl_KeyItem8	tbl_regfilepath",
+        "2026/12/01 10:00:00	請求書	山田太郎	全員	2030/12/31	株式会社テスト	1000	k3	k4	k5	k6	k7	k8	D:\DocumentRoot\書庫\請求書.pdf",
+        "2026/12/02 11:00:00	見積書	佐藤花子		2031/03/31	取引先	2000							D:\DocumentRoot\書庫\見積書.pdf"}
+    Public ReadOnly UserAccount As String() = {
+        "UserID	Password	利用者名	利用者資格	登録日	所属	登録	検索	閲覧	修正	移動	削除	退避	復元	管理",
+        "user01	pw01	山田太郎	管理者	2026/01/01	総務部	1	1	1	1	1	1	1	1	1"}
+    Public ReadOnly LogTable As String() = {
+        "log_日時	log_種別	log_WinloginID	log_HostName	log_IPアドレス	log_文書の種類	log_文書ファイル名	log_OpeParam1	log_OpeParam2	log_OpeParam3",
+        "2026/12/01 10:00:00	登録	yamada	PC01	127.0.0.1	請求書	請求書.pdf	p1		p3"}
+
+    Public Sub WriteTables(Optional ByVal missing As String = "")
+        Dim folder As String = Environment.GetEnvironmentVariable("RK2_SQL_DATA")
+        Assert.False(String.IsNullOrEmpty(folder), "RK2_SQL_DATA names the SQL Server stand-in's data folder")
+        For Each table As KeyValuePair(Of String, String()) In {New KeyValuePair(Of String, String())("tbl_DocRegdb", DocRegdb),
+                                                                New KeyValuePair(Of String, String())("tbl_UserAccount", UserAccount),
+                                                                New KeyValuePair(Of String, String())("tbl_Log", LogTable)}
+            Dim tableFile As String = Path.Combine(folder, table.Key & ".tsv")
+            If table.Key = missing Then
+                File.Delete(tableFile)
+            Else
+                File.WriteAllLines(tableFile, table.Value)
+            End If
+        Next
+    End Sub
+
+End Module
