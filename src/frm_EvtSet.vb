@@ -607,6 +607,7 @@ Public Class frm_EvtSet
     Private Sub cbx_曜日_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbx_曜日.SelectedIndexChanged
         If frmShowCompleted Then
             EditBukStartTime.GetFirstStartTime(cbx_日週月区分.Text, cbx_指定日.Text, cbx_曜日.Text, cbx_時刻.Text, 開始日時Str)
+            If 開始日時Str = "" Then Exit Sub
             開始日時Datetime = DateTime.ParseExact(開始日時Str, "yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
             formattedDate = 開始日時Datetime.ToString("yyyy/MM/dd HH:mm")
             lb_BackupStartTime.Text = formattedDate

@@ -99,6 +99,8 @@ Public Class SettingsTests
     <Fact>
     Public Sub Preview_follows_the_schedule()
         Dim dlg As frm_EvtSet = ShowDialog()
+        dlg.cbx_曜日.SelectedItem = "水"
+        Assert.Equal("", dlg.lb_BackupStartTime.Text)
         dlg.cbx_時刻.Text = "23:00"
         dlg.cbx_日週月区分.SelectedItem = "毎日"
         Dim daily As String = dlg.lb_BackupStartTime.Text
