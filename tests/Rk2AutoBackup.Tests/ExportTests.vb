@@ -3,13 +3,7 @@
 ''' </summary>
 <Collection("UI")>
 Public Class ExportTests
-    Implements IDisposable
-
-    Private ReadOnly env As New TestEnv
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        env.Dispose()
-    End Sub
+    Inherits EnvTests
 
     <Fact>
     Public Sub Export_writes_the_three_tables()

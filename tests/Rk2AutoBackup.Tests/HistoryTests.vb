@@ -4,13 +4,7 @@
 ''' </summary>
 <Collection("UI")>
 Public Class HistoryTests
-    Implements IDisposable
-
-    Private ReadOnly env As New TestEnv
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        env.Dispose()
-    End Sub
+    Inherits EnvTests
 
     <Fact>
     Public Sub History_keeps_the_newest_generations()

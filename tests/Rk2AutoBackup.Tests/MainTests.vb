@@ -7,13 +7,7 @@ Imports System.Net
 ''' </summary>
 <Collection("UI")>
 Public Class MainTests
-    Implements IDisposable
-
-    Private ReadOnly env As New TestEnv
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        env.Dispose()
-    End Sub
+    Inherits EnvTests
 
     Private Function Liveness() As String
         Return Path.Combine(env.EnvFolder, "lifeAutoBackup.txt")

@@ -5,13 +5,7 @@ Imports System.Globalization
 ''' </summary>
 <Collection("UI")>
 Public Class SettingsTests
-    Implements IDisposable
-
-    Private ReadOnly env As New TestEnv
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        env.Dispose()
-    End Sub
+    Inherits EnvTests
 
     Private Function ShowDialog() As frm_EvtSet
         Dim dlg As frm_EvtSet = env.Track(New frm_EvtSet)

@@ -134,6 +134,17 @@ Public Class TestEnv
 
 End Class
 
+''' <summary>A test class whose every test gets its own TestEnv.</summary>
+Public MustInherit Class EnvTests
+    Implements IDisposable
+
+    Protected ReadOnly env As New TestEnv
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        env.Dispose()
+    End Sub
+End Class
+
 ''' <summary>Every test class is in this one collection, which waits at its end for the schedule loops.</summary>
 <CollectionDefinition("UI")>
 Public Class UiCollection
