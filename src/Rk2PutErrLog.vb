@@ -15,7 +15,7 @@ Namespace Global.Rk2PutErrLog
 
             Try
                 Dim outline As String = DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss") & "," & ErrAction & "," & ErrParam1 & "," & ErrParam2
-                File.AppendAllText(LogFolder & "\Rk2AutoBackupErr.log", outline & vbCrLf, Encoding.GetEncoding("shift_jis"))
+                File.AppendAllLines(LogFolder & "\Rk2AutoBackupErr.log", {outline}, Encoding.GetEncoding("shift_jis"))
             Catch ex As Exception
             End Try
 
