@@ -137,7 +137,9 @@ Public Class frm_EvtSet
     Private Sub btn_Rtn_m_MouseClick(sender As Object, e As MouseEventArgs) Handles btn_Rtn_m.MouseClick
         '   LeftClick	MouseClick	ボタンを離したときのクリックイベント
         If e.Button = MouseButtons.Left Then
-            ' Dispose closes and releases this form on a left click of the hover image.
+            ' Close ends the dialog and enables its owner again (under Mono Dispose alone leaves
+            ' the owner disabled); Dispose then releases this form on a left click of the hover image.
+            Me.Close()
             Me.Dispose()
         End If
     End Sub

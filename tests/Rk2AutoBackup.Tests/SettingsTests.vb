@@ -27,6 +27,9 @@ Public Class SettingsTests
             Sub() main = env.StartMain())
 
         Assert.Equal("待機中", main.btn_実行状態.Text)
+        ' 戻った後、メイン画面は操作でき、スケジュールのループが動く
+        Assert.True(main.Enabled)
+        Assert.True(main.BackgroundWorker1.IsBusy)
         Assert.Equal(env.StorageRoot, main.lb_1010StoragePath.Text)
         Assert.Equal(env.LogFolder, main.lb_6060LogFolder_Path.Text)
         Assert.NotEqual("", main.lb_222次回バックアップ開始日時.Text)
@@ -118,11 +121,15 @@ Public Class SettingsTests
     End Function
 
     <Fact>
-    Public Sub Return_closes_the_dialog_and_EnvSet_reopens_it_with_the_settings()
+    Public Sub EnvSet_after_a_run_reopens_the_settings_and_the_main_window_follows_them()
+        SqlTables.WriteTables()
         env.SaveSettings()
         Dim main As frm_main = env.StartMain()
+        main.BackupExecProc()
+        TestEnv.Pump(Function() False, 1)
         Dim otherRoot As String = Path.Combine(env.Root, "DocumentRoot2")
         Directory.CreateDirectory(otherRoot)
+        Dim newTime As String = ((Now.Hour + 13) Mod 24).ToString("00") & ":00"
         TestEnv.Press(main, "btn_exec_Click")
         Assert.True(main.btn_EnvSet.Visible)
 
@@ -132,13 +139,25 @@ Public Class SettingsTests
                 reopened = dlg
                 Assert.Equal(env.StorageRoot, reopened.txb_StorageRootPath.Text)
                 reopened.txb_StorageRootPath.Text = otherRoot
+                reopened.cbx_時刻.Text = newTime
                 TestEnv.Press(dlg, "btn_Set_m_MouseClick")
                 TestEnv.Press(dlg, "btn_Rtn_m_MouseClick")
             End Sub,
             Sub() main.btn_EnvSet.PerformClick())
 
         Assert.True(reopened.IsDisposed)
+        Assert.True(main.Enabled)
         Assert.Equal(otherRoot, main.lb_1010StoragePath.Text)
+        ' 新しい時刻は、ループの次の報告の後も、次の実行の後も続く
+        Dim reports As Integer = 0
+        AddHandler main.BackgroundWorker1.ProgressChanged, Sub() reports += 1
+        Assert.True(TestEnv.Pump(Function() reports > 0, 15))
+        Dim first As DateTime = DateTime.Parse(newTime)
+        If first < Now Then first = first.AddDays(1)
+        Assert.Equal(first.ToString("yyyy/MM/dd HH:mm:ss", CultureInfo.InvariantCulture), main.lb_222次回バックアップ開始日時.Text)
+        main.BackupExecProc()
+        TestEnv.Pump(Function() False, 1)
+        Assert.Equal(first.AddDays(1).ToString("yyyy/MM/dd HH:mm:ss", CultureInfo.InvariantCulture), main.lb_222次回バックアップ開始日時.Text)
     End Sub
 
 End Class
