@@ -193,6 +193,8 @@ Public Class frm_main
             Exit Sub
         Else
             lb_222次回バックアップ開始日時.Text = 初回開始日時Str
+            ' The new first start replaces the next start that an earlier run worked out.
+            次の開始日時Str = ""
         End If
 
         ' The format shows days, hours and minutes. For example, a span of 1 day 2 h 30 min shows
