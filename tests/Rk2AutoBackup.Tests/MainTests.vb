@@ -107,6 +107,24 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub Second_start_ends_and_the_first_goes_on()
+        env.SaveSettings()
+        Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Rk2AutoBackup.exe")
+        Dim info As New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False}
+        Using first As Process = Process.Start(info)
+            Try
+                Assert.True(TestEnv.Pump(Function() File.Exists(Liveness()), 30))
+                Using second As Process = Process.Start(info)
+                    Assert.True(second.WaitForExit(15000))
+                End Using
+                Assert.False(first.HasExited)
+            Finally
+                first.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Exit_image_deletes_the_liveness_file_and_ends()
         env.SaveSettings()
         Dim main As frm_main = env.StartMain()
