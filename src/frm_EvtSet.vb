@@ -344,7 +344,7 @@ Public Class frm_EvtSet
             ErrMsg1.Text = "操作履歴の保存日数が設定されていません"
             Exit Sub
         Else
-            If Not IsNumeric(txb_SaveOpelogDays.Text) Then
+            If Not Integer.TryParse(txb_SaveOpelogDays.Text, Nothing) Then
                 ErrMsg1.Text = "SaveOpelogDaysが数値ではありません"
                 Exit Sub
             End If
@@ -378,12 +378,12 @@ Public Class frm_EvtSet
             ErrMsg2.Text = "世代数が指定されていません"
             Exit Sub
         Else
-            If Not IsNumeric(cbx_世代数.Text) Then
+            If Not Integer.TryParse(cbx_世代数.Text, Nothing) Then
                 ErrMsg2.Text = "世代数は数値で指定します"
                 Exit Sub
             Else
-                ' The combo lists 1 to 7, and the check rejects anything above 7.
-                If Integer.Parse(cbx_世代数.Text) > 7 Then
+                ' The combo lists 1 to 7, and the check rejects anything outside 0 to 7.
+                If Integer.Parse(cbx_世代数.Text) < 0 Or Integer.Parse(cbx_世代数.Text) > 7 Then
                     ErrMsg2.Text = "世代数は 0～7 の範囲で指定します"
                     Exit Sub
                 End If
@@ -404,7 +404,8 @@ Public Class frm_EvtSet
                     ErrMsg2.Text = "日週月区分に誤りがあります"
                     Exit Sub
             End Select
-            ' A weekday is required only for 毎週 and 隔週. For 毎日 and 毎月 the weekday is not checked.
+            ' A weekday is required only for 毎週 and 隔週, and a day only for 毎月. For 毎日 neither is
+            ' checked.
             Select Case cbx_日週月区分.Text
                 Case "毎週", "隔週"
                     If cbx_曜日.Text = "" Then
@@ -421,6 +422,18 @@ Public Class frm_EvtSet
                             Case "日"
                             Case Else
                                 ErrMsg2.Text = "曜日の指定に誤りがあります"
+                                Exit Sub
+                        End Select
+                    End If
+                Case "毎月"
+                    If cbx_指定日.Text = "" Then
+                        ErrMsg2.Text = "指定日が選択されていません"
+                        Exit Sub
+                    Else
+                        Select Case cbx_指定日.Text
+                            Case "月初", "5", "10", "月末"
+                            Case Else
+                                ErrMsg2.Text = "指定日の指定に誤りがあります"
                                 Exit Sub
                         End Select
                     End If

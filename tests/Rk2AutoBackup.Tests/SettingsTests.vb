@@ -54,9 +54,12 @@ Public Class SettingsTests
     <Theory>
     <InlineData("host", "", "SQL Serverのホスト名が設定されていません")>
     <InlineData("days", "10000", "操作履歴の保存日数が9999以内で指定します")>
+    <InlineData("days", "1.5", "SaveOpelogDaysが数値ではありません")>
     <InlineData("storage", "/nonexistent/DocumentRoot", "設定されている文書格納ルートフォルダが存在しません")>
     <InlineData("generations", "8", "世代数は 0～7 の範囲で指定します")>
     <InlineData("weekday", "", "曜日が選択されていません")>
+    <InlineData("day", "", "指定日が選択されていません")>
+    <InlineData("day", "15", "指定日の指定に誤りがあります")>
     <InlineData("time", "01:00:00", "時刻の指定はHH:MMで指定します")>
     <InlineData("time", "24:00", "時刻のHHは 0～23 の範囲で指定します")>
     <InlineData("delay", "3", "バックアップ時のDelay時刻は 0～2 の範囲で指定します")>
@@ -69,6 +72,7 @@ Public Class SettingsTests
                 Case "storage" : dlg.txb_StorageRootPath.Text = value
                 Case "generations" : dlg.cbx_世代数.Text = value
                 Case "weekday" : dlg.cbx_日週月区分.Text = "隔週" : dlg.cbx_曜日.Text = value
+                Case "day" : dlg.cbx_日週月区分.Text = "毎月" : dlg.cbx_指定日.Text = value
                 Case "time" : dlg.cbx_時刻.Text = value
                 Case "delay" : dlg.cbx_DilayTime.Text = value
             End Select
