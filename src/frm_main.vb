@@ -103,6 +103,7 @@ Public Class frm_main
         If PrevInstance() Then
             ' The second instance disposes its form so only one copy schedules backups.
             Me.Dispose()
+            Exit Sub
         End If
 
         Field_Clear()
@@ -317,6 +318,9 @@ Public Class frm_main
         lb_6666LogFolderSize.Text = DspSize
         LogFolderSize = Decimal.Parse(DspSize)
 
+        Directory_Size(System_Ini_Folder, DspSize)
+        iniFolderSize = Decimal.Parse(DspSize)
+
         ' All five folder sizes are in MB. Table exports are not included, as Label14 states.
         TotalSize = Decimal.Add(Decimal.Add(Decimal.Add(Decimal.Add(StorageSize, DataFolderSize), iniFolderSize), EnvFolderSize), LogFolderSize)
         lb_7777TotalSize.Text = CStr(TotalSize.ToString("0.00"))
@@ -324,7 +328,7 @@ Public Class frm_main
 
     End Sub
     ''' <summary>
-    ''' Continuflag becomes "OK" only when the common settings were read.
+    ''' Continuflag becomes "OK" only when the common settings were read, and "NG" when reading fails.
     ''' </summary>
     Public Sub Get_SystemCommon()
 
@@ -347,6 +351,7 @@ Public Class frm_main
             ErrParam1 = ex.Message
             ErrParam2 = ex.StackTrace
             PutErrlog.Putlog(System_Log_Folder, ErrAction, ErrParam1, ErrParam2)
+            Continuflag = "NG"
 
         End Try
 
@@ -583,11 +588,11 @@ Public Class frm_main
     End Sub
 
     ''' <summary>
-    ''' An empty or missing folder returns without touching DspSize, so the caller parses whatever
-    ''' DspSize held from the previous call.
+    ''' An empty or missing folder gives the size 0.
     ''' </summary>
     Public Sub Directory_Size(ByVal TargetDir, ByRef DspSize)
 
+        DspSize = 0
         If TargetDir = "" Then
 
             Exit Sub
@@ -1075,16 +1080,31 @@ Public Class frm_main
 
     End Sub
     ''' <summary>
-    ''' Order matters here. Create_Backupini starts a fresh RkBackup.ini before the ini folder is
+    ''' Order matters here. The next start is worked out first, so a run that stops is not started
+    ''' again on the next pass. Create_Backupini starts a fresh RkBackup.ini before the ini folder is
     ''' copied, so the copy holds only the input section. SetResult_Backupini then appends the
     ''' output section, and RkBackupini_Copy overwrites that copy with the complete file. The four
-    ''' folder copies stop the run on "NG". The database and storage steps do not set Continuflag.
+    ''' folder copies stop the run on "NG", which each run clears first. Of the database and storage
+    ''' steps only a failed table count sets Continuflag, and the result then records it.
     ''' </summary>
     Public Sub BackupExecProc()
 
         '開始時刻
         StartDD = Today.Day.ToString().PadLeft(2, "0"c)
         BackupDDPath = BackUpRootPath & "\Backup" & StartDD
+        Continuflag = ""
+
+        '次回開始日
+        EditBukStartTime.NextStartTim(Set日週月区分, Set指定日, Set曜日, StartScheduleDateTime.ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture), 次の開始日時Str)
+
+        ' If parsing fails, only a message box shows and StartScheduleDateTime keeps its old
+        ' value.
+        Try
+            StartScheduleDateTime = DateTime.Parse(次の開始日時Str)
+
+        Catch ex As Exception
+            MessageBox.Show(ex.ToString)
+        End Try
 
         Create_Backupini()
 
@@ -1129,18 +1149,6 @@ Public Class frm_main
         ' applied.
         Rk2Autobackuplog.Deletelog(BackUpRootPath, Set世代数)
         Rk2Autobackuplog.DeleteDD(BackUpRootPath, Set世代数)
-
-        '次回開始日
-        EditBukStartTime.NextStartTim(Set日週月区分, Set指定日, Set曜日, lb_222次回バックアップ開始日時.Text, 次の開始日時Str)
-
-        ' If parsing fails, only a message box shows and StartScheduleDateTime keeps its old
-        ' value.
-        Try
-            StartScheduleDateTime = DateTime.Parse(次の開始日時Str)
-
-        Catch ex As Exception
-            MessageBox.Show(ex.ToString)
-        End Try
 
         ProcProgress = "バックアップが正常に終了しました。"
         BackupEndFlag = "End"
@@ -1456,8 +1464,9 @@ Public Class frm_main
         outline = "BackupEndTime=" & 前回バックアップ終了日時Str
         sr.WriteLine(outline)
 
-        ' This is reached only after the four folder copies ended without "NG".
-        BkResult = 0
+        ' This is reached only after the four folder copies ended without "NG", so "NG" here is a
+        ' failed table count, and the result is then 1.
+        BkResult = If(Continuflag = "NG", 1, 0)
         outline = "Result=" & BkResult.ToString
         sr.WriteLine(outline)
 
@@ -1548,7 +1557,7 @@ Public Class frm_main
     End Sub
     ''' <summary>
     ''' The table name is joined into the SQL text. It is called only with the fixed names in
-    ''' Backup_DataBase. On failure a message box shows and TableCount keeps its previous value.
+    ''' Backup_DataBase. On failure a message box shows, TableCount becomes 0 and Continuflag "NG".
     ''' </summary>
     Public Sub Get_TableCount(ByVal targetTable, ByRef TableCount)
 
@@ -1576,6 +1585,8 @@ Public Class frm_main
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+            TableCount = 0
+            Continuflag = "NG"
         End Try
 
 

@@ -22,22 +22,17 @@ Public Class ExportTests
     End Sub
 
     <Fact>
-    Public Sub Missing_table_shows_the_export_error_and_the_run_goes_on()
+    Public Sub Missing_table_shows_the_export_error_and_the_run_goes_on_as_abnormal()
         SqlTables.WriteTables(missing:="tbl_Log")
         env.SaveSettings()
         Dim main As frm_main = env.StartMain()
-        Dim captions As New List(Of String)
-        TestEnv.WhileAnswering(
-            Sub(box)
-                captions.Add(box.Text)
-                box.Close()
-            End Sub,
-            Sub() main.BackupExecProc())
+        Dim captions As List(Of String) = TestEnv.ClosingBoxes(Sub() main.BackupExecProc())
 
         Assert.Contains(" Export_LogTable", captions)
         Dim dayFolder As String = Path.Combine(env.BackupRoot, "Backup" & Today.Day.ToString("00"))
         Assert.True(File.Exists(Path.Combine(dayFolder, "DB", "DocRegDB_Backup.tsv")))
         Assert.True(File.Exists(Path.Combine(dayFolder, "DocumentRoot", "書庫", "文書1.txt")))
+        Assert.Contains("Result=1", env.ReadSJis(dayFolder, "RkBackup.ini"))
     End Sub
 
 End Class

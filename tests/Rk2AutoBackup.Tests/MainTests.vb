@@ -76,6 +76,26 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub Run_stopped_by_a_copy_error_waits_for_the_next_start_and_the_next_run_goes_through()
+        SqlTables.WriteTables()
+        env.SaveSettings()
+        Dim main As frm_main = env.StartMain()
+        Dim first As DateTime = DateTime.Parse(main.lb_222次回バックアップ開始日時.Text)
+        Directory.Delete(env.DataFolder, True)
+        Dim captions As List(Of String) = TestEnv.ClosingBoxes(Sub() main.BackupExecProc())
+        TestEnv.Pump(Function() False, 1)
+
+        Assert.Equal({"Backup_Datafolder"}, captions)
+        Assert.Equal(first.AddDays(1).ToString("yyyy/MM/dd HH:mm:ss", CultureInfo.InvariantCulture), main.lb_222次回バックアップ開始日時.Text)
+        Directory.CreateDirectory(env.DataFolder)
+        File.WriteAllText(Path.Combine(env.DataFolder, "data.txt"), "data")
+        main.BackupExecProc()
+        Dim dayFolder As String = Path.Combine(env.BackupRoot, "Backup" & Today.Day.ToString("00"))
+        Assert.True(File.Exists(Path.Combine(dayFolder, "Data", "data.txt")))
+        Assert.Contains("Result=0", env.ReadSJis(dayFolder, "RkBackup.ini"))
+    End Sub
+
+    <Fact>
     Public Sub Missing_source_folder_stops_startup()
         env.SaveSettings()
         Directory.Delete(env.LogFolder)

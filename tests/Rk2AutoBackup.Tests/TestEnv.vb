@@ -116,6 +116,17 @@ Public Class TestEnv
         End Using
     End Sub
 
+    ''' <summary>Runs the action, closes each message box that it opens and gives their captions.</summary>
+    Public Shared Function ClosingBoxes(ByVal action As Action) As List(Of String)
+        Dim captions As New List(Of String)
+        WhileAnswering(
+            Sub(box)
+                captions.Add(box.Text)
+                box.Close()
+            End Sub, action)
+        Return captions
+    End Function
+
     Public Function ReadSJis(ParamArray parts As String()) As String
         Return File.ReadAllText(Path.Combine(parts), SJis)
     End Function
