@@ -344,12 +344,13 @@ Public Class frm_EvtSet
             ErrMsg1.Text = "操作履歴の保存日数が設定されていません"
             Exit Sub
         Else
-            If Not Integer.TryParse(txb_SaveOpelogDays.Text, Nothing) Then
+            Dim 保存日数 As Integer
+            If Not Integer.TryParse(txb_SaveOpelogDays.Text, 保存日数) Then
                 ErrMsg1.Text = "SaveOpelogDaysが数値ではありません"
                 Exit Sub
             End If
             ' The designer limits this box to 4 characters, matching the 9999 upper bound.
-            If Integer.Parse(txb_SaveOpelogDays.Text) > 9999 Then
+            If 保存日数 > 9999 Then
                 ErrMsg1.Text = "操作履歴の保存日数が9999以内で指定します"
                 Exit Sub
             End If
@@ -378,12 +379,13 @@ Public Class frm_EvtSet
             ErrMsg2.Text = "世代数が指定されていません"
             Exit Sub
         Else
-            If Not Integer.TryParse(cbx_世代数.Text, Nothing) Then
+            Dim 世代数 As Integer
+            If Not Integer.TryParse(cbx_世代数.Text, 世代数) Then
                 ErrMsg2.Text = "世代数は数値で指定します"
                 Exit Sub
             Else
                 ' The combo lists 1 to 7, and the check rejects anything outside 0 to 7.
-                If Integer.Parse(cbx_世代数.Text) < 0 Or Integer.Parse(cbx_世代数.Text) > 7 Then
+                If 世代数 < 0 Or 世代数 > 7 Then
                     ErrMsg2.Text = "世代数は 0～7 の範囲で指定します"
                     Exit Sub
                 End If

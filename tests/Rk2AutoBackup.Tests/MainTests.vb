@@ -49,11 +49,7 @@ Public Class MainTests
 
     <Fact>
     Public Sub Scheduled_run_backs_up_everything_into_the_day_folder()
-        SqlTables.WriteTables()
-        env.SaveSettings()
-        Dim main As frm_main = env.StartMain()
-        main.BackupExecProc()
-        TestEnv.Pump(Function() False, 1)
+        Dim main As frm_main = env.StartMainAndRun()
 
         Dim dayFolder As String = Path.Combine(env.BackupRoot, "Backup" & Today.Day.ToString("00"))
         Assert.True(File.Exists(Path.Combine(dayFolder, "ini", "SystemCtl.ini")))

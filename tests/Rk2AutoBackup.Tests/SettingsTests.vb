@@ -126,11 +126,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub EnvSet_after_a_run_reopens_the_settings_and_the_main_window_follows_them()
-        SqlTables.WriteTables()
-        env.SaveSettings()
-        Dim main As frm_main = env.StartMain()
-        main.BackupExecProc()
-        TestEnv.Pump(Function() False, 1)
+        Dim main As frm_main = env.StartMainAndRun()
         Dim otherRoot As String = Path.Combine(env.Root, "DocumentRoot2")
         Directory.CreateDirectory(otherRoot)
         Dim newTime As String = ((Now.Hour + 13) Mod 24).ToString("00") & ":00"

@@ -76,6 +76,16 @@ Public Class TestEnv
         Return main
     End Function
 
+    ''' <summary>Serves the tables, saves the settings, opens the main window and runs one backup.</summary>
+    Public Function StartMainAndRun() As frm_main
+        SqlTables.WriteTables()
+        SaveSettings()
+        Dim main As frm_main = StartMain()
+        main.BackupExecProc()
+        Pump(Function() False, 1)
+        Return main
+    End Function
+
     Public Function Track(Of T As Form)(ByVal f As T) As T
         forms.Add(f)
         Return f
