@@ -19,7 +19,7 @@ Public Class frm_EvtSet
     ''' clear_field runs first so that the designer placeholder texts (ErrMsg1, ErrMsg2, the sample
     ''' date, "2560") are never shown. The ini values then overwrite the cleared fields.
     ''' </summary>
-    Private Sub frm_EvtSet1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_EvtSet_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call clear_field()
         Call Get_SystemCommon()
         Call Get_SystemCtl()
@@ -248,9 +248,8 @@ Public Class frm_EvtSet
         ' box.
         folderbrowserdia.SelectedPath = System_Env_Folder
         folderbrowserdia.ShowNewFolderButton = True
-        Dim dlg = folderbrowserdia.ShowDialog(Me)
         ' Any result other than Cancel takes the selected path.
-        If dlg <> DialogResult.Cancel Then
+        If folderbrowserdia.ShowDialog(Me) <> DialogResult.Cancel Then
             txb_envfolder.Text = folderbrowserdia.SelectedPath
         End If
     End Sub
@@ -260,8 +259,7 @@ Public Class frm_EvtSet
         Dim folderbrowserdia As New FolderBrowserDialog
         folderbrowserdia.SelectedPath = System_data_Folder
         folderbrowserdia.ShowNewFolderButton = True
-        Dim dlg = folderbrowserdia.ShowDialog(Me)
-        If dlg <> DialogResult.Cancel Then
+        If folderbrowserdia.ShowDialog(Me) <> DialogResult.Cancel Then
             txb_dataFolder.Text = folderbrowserdia.SelectedPath
         End If
     End Sub
@@ -272,8 +270,7 @@ Public Class frm_EvtSet
             Dim folderbrowserdia As New FolderBrowserDialog
             folderbrowserdia.SelectedPath = System_Log_Folder
             folderbrowserdia.ShowNewFolderButton = True
-            Dim dlg = folderbrowserdia.ShowDialog(Me)
-            If dlg <> DialogResult.Cancel Then
+            If folderbrowserdia.ShowDialog(Me) <> DialogResult.Cancel Then
                 txb_logfolder.Text = folderbrowserdia.SelectedPath
             End If
         End If
@@ -284,8 +281,7 @@ Public Class frm_EvtSet
         Dim folderbrowserdia As New FolderBrowserDialog
         folderbrowserdia.SelectedPath = StorageRootPath
         folderbrowserdia.ShowNewFolderButton = True
-        Dim dlg = folderbrowserdia.ShowDialog(Me)
-        If dlg <> DialogResult.Cancel Then
+        If folderbrowserdia.ShowDialog(Me) <> DialogResult.Cancel Then
             txb_StorageRootPath.Text = folderbrowserdia.SelectedPath
         End If
     End Sub
@@ -295,8 +291,7 @@ Public Class frm_EvtSet
         Dim folderbrowserdia As New FolderBrowserDialog
         folderbrowserdia.SelectedPath = BackUpRootPath
         folderbrowserdia.ShowNewFolderButton = True
-        Dim dlg = folderbrowserdia.ShowDialog(Me)
-        If dlg <> DialogResult.Cancel Then
+        If folderbrowserdia.ShowDialog(Me) <> DialogResult.Cancel Then
             txb_BackUpRootPath.Text = folderbrowserdia.SelectedPath
         End If
     End Sub
@@ -466,7 +461,7 @@ Public Class frm_EvtSet
                 ErrMsg2.Text = "時刻のHHは数値で指定します"
                 Exit Sub
             Else
-                If Integer.Parse(HH) > 23 Then
+                If HH > 23 Then
                     ErrMsg2.Text = "時刻のHHは 0～23 の範囲で指定します"
                     Exit Sub
                 End If
@@ -475,7 +470,7 @@ Public Class frm_EvtSet
                 ErrMsg2.Text = "分のMMは数値で指定します"
                 Exit Sub
             Else
-                If Integer.Parse(MM) > 59 Then
+                If MM > 59 Then
                     ErrMsg2.Text = "分のMMは 0～59 の範囲で指定します"
                     Exit Sub
                 End If
@@ -506,55 +501,53 @@ Public Class frm_EvtSet
     ''' then the host and schedule to SystemCtl.ini. Each list begins with its section header.
     ''' </summary>
     Public Sub Put_SetParam()
-        Dim chkstg As String
-        Dim DocBindGrouplist As New List(Of String)()
-        chkstg = "[RkSystemCommon_Input]"
-        DocBindGrouplist.Add(chkstg)
+        Dim iniLine As String
+        Dim iniData As New List(Of String)()
+        iniLine = "[RkSystemCommon_Input]"
+        iniData.Add(iniLine)
         ' The cached folder fields are updated so that the folder dialogs open at the newly saved
         ' paths.
         System_Env_Folder = txb_envfolder.Text
         ' Folder paths are wrapped in double quotes, for example
         ' SystemEnvFolder="D:\Fenvibex\docsearchsqldb\Env".
-        chkstg = "SystemEnvFolder=""" & System_Env_Folder & """"
-        DocBindGrouplist.Add(chkstg)
+        iniLine = "SystemEnvFolder=""" & System_Env_Folder & """"
+        iniData.Add(iniLine)
         System_data_Folder = txb_dataFolder.Text
-        chkstg = "SystemDataFolder=""" & System_data_Folder & """"
-        DocBindGrouplist.Add(chkstg)
+        iniLine = "SystemDataFolder=""" & System_data_Folder & """"
+        iniData.Add(iniLine)
         System_Log_Folder = txb_logfolder.Text
-        chkstg = "SystemLogFolder=""" & System_Log_Folder & """"
-        DocBindGrouplist.Add(chkstg)
-        Dim infilename As String = SysComPath & "\SystemCommon.ini"
-        Call PutMasterlist.PutDBlist(infilename, DocBindGrouplist)
+        iniLine = "SystemLogFolder=""" & System_Log_Folder & """"
+        iniData.Add(iniLine)
+        Call PutMasterlist.PutDBlist(SysComPath & "\SystemCommon.ini", iniData)
         '
-        DocBindGrouplist = New List(Of String)()
-        chkstg = "[RkMFPScanCtl_Input]"
-        DocBindGrouplist.Add(chkstg)
+        iniData = New List(Of String)()
+        iniLine = "[RkMFPScanCtl_Input]"
+        iniData.Add(iniLine)
         ' The host name and the numeric values are written without quotes.
-        chkstg = "SQLServerHostName=" & txb_SQLServerHostName.Text
-        DocBindGrouplist.Add(chkstg)
+        iniLine = "SQLServerHostName=" & txb_SQLServerHostName.Text
+        iniData.Add(iniLine)
 
-        chkstg = "SaveOpelogDays=" & txb_SaveOpelogDays.Text
-        DocBindGrouplist.Add(chkstg)
-        chkstg = "StorageRootPath=""" & txb_StorageRootPath.Text & """"
-        DocBindGrouplist.Add(chkstg)
-        chkstg = "BackUpRootPath=""" & txb_BackUpRootPath.Text & """"
-        DocBindGrouplist.Add(chkstg)
-        chkstg = "世代数=" & cbx_世代数.Text
-        DocBindGrouplist.Add(chkstg)
-        chkstg = "日週月区分=" & cbx_日週月区分.Text
-        DocBindGrouplist.Add(chkstg)
+        iniLine = "SaveOpelogDays=" & txb_SaveOpelogDays.Text
+        iniData.Add(iniLine)
+        iniLine = "StorageRootPath=""" & txb_StorageRootPath.Text & """"
+        iniData.Add(iniLine)
+        iniLine = "BackUpRootPath=""" & txb_BackUpRootPath.Text & """"
+        iniData.Add(iniLine)
+        iniLine = "世代数=" & cbx_世代数.Text
+        iniData.Add(iniLine)
+        iniLine = "日週月区分=" & cbx_日週月区分.Text
+        iniData.Add(iniLine)
         ' 指定日 and 曜日 are written even while their combos are disabled, so they may be saved as
         ' empty values.
-        chkstg = "指定日=" & cbx_指定日.Text
-        DocBindGrouplist.Add(chkstg)
-        chkstg = "曜日=" & cbx_曜日.Text
-        DocBindGrouplist.Add(chkstg)
-        chkstg = "時刻=" & cbx_時刻.Text
-        DocBindGrouplist.Add(chkstg)
-        chkstg = "DilayTime=" & cbx_DilayTime.Text
-        DocBindGrouplist.Add(chkstg)
-        infilename = SysComPath & "\SystemCtl.ini"
-        Call PutMasterlist.PutDBlist(infilename, DocBindGrouplist)
+        iniLine = "指定日=" & cbx_指定日.Text
+        iniData.Add(iniLine)
+        iniLine = "曜日=" & cbx_曜日.Text
+        iniData.Add(iniLine)
+        iniLine = "時刻=" & cbx_時刻.Text
+        iniData.Add(iniLine)
+        iniLine = "DilayTime=" & cbx_DilayTime.Text
+        iniData.Add(iniLine)
+        Call PutMasterlist.PutDBlist(SysComPath & "\SystemCtl.ini", iniData)
         InfoMsg1.Text = "設定内容を保存しました"
     End Sub
 
@@ -599,7 +592,7 @@ Public Class frm_EvtSet
                 ' The time is parsed only to test it, and the result is thrown away. Half-typed
                 ' text such as "1:" fails, so the preview is not refreshed until the entry forms a
                 ' valid time.
-                Dim result As DateTime = DateTime.Parse(CDate(Today.Date & " " & cbx_時刻.Text))
+                Dim result As DateTime = CDate(Today.Date & " " & cbx_時刻.Text)
             Catch ex As Exception
                 Exit Sub
             End Try
