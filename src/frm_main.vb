@@ -200,7 +200,7 @@ Public Class frm_main
 
         ' The format shows days, hours and minutes. For example, a span of 1 day 2 h 30 min shows
         ' "1日 02時間 30分".
-        Dim span As TimeSpan = DateTime.Parse(lb_222次回バックアップ開始日時.Text) - DateTime.Parse(Now())
+        Dim span As TimeSpan = DateTime.Parse(lb_222次回バックアップ開始日時.Text) - Now
         lb_111開始までの残り時間.Text = span.ToString("d'日 'hh'時間 'mm'分'") & " 後に起動されます"
 
         If DateTime.TryParse(初回開始日時Str, StartScheduleDateTime) Then
@@ -270,7 +270,7 @@ Public Class frm_main
             End If
         End If
 
-        TotalFileCount = Convert.ToInt32(StorageFileCount + DataFileCount + iniFileCount + EnvFileCount + LogFileCount)
+        TotalFileCount = StorageFileCount + DataFileCount + iniFileCount + EnvFileCount + LogFileCount
 
         ' An empty connection string only shows a message, and start-up continues.
         EditConectionString.ContctionStrings(SQLServerHostName, ConectionStringText)
@@ -323,7 +323,7 @@ Public Class frm_main
 
         ' All five folder sizes are in MB. Table exports are not included, as Label14 states.
         TotalSize = Decimal.Add(Decimal.Add(Decimal.Add(Decimal.Add(StorageSize, DataFolderSize), iniFolderSize), EnvFolderSize), LogFolderSize)
-        lb_7777TotalSize.Text = CStr(TotalSize.ToString("0.00"))
+        lb_7777TotalSize.Text = TotalSize.ToString("0.00")
 
 
     End Sub
@@ -615,7 +615,7 @@ Public Class frm_main
                 ' Bytes are converted to MB with 1024 × 1024. For example, 5242880 bytes shows as
                 ' "5.00".
                 TotalByte = (TotalByte / (1024.0 * 1024.0))
-                DspSize = CStr(TotalByte.ToString("0.00"))
+                DspSize = TotalByte.ToString("0.00")
 
             Else
 
@@ -906,11 +906,10 @@ Public Class frm_main
             End If
 
             ' The response line is the current time, a comma and "AutoBackup Restart".
-            Dim ResponseDate As String = Now & "," & "AutoBackup Restart"
-            Dim dt As New List(Of String)
-            dt.Add(ResponseDate)
+            Dim ResponseLines As New List(Of String)
+            ResponseLines.Add(Now & "," & "AutoBackup Restart")
 
-            Putmasterlist.PutDBlist(AutoBackupRestartResponsePath, dt)
+            Putmasterlist.PutDBlist(AutoBackupRestartResponsePath, ResponseLines)
             Application.Restart()
             ' Restart ends this process also where it is called off the UI thread (under Mono).
             Environment.Exit(0)
@@ -1253,11 +1252,8 @@ Public Class frm_main
 
         Try
 
-            Dim copySourcePath As String = System_Ini_Folder
-            Dim copyDestinatioPath As String = BackupDDPath & "\ini"
-
             'iniフォルダの退避先バックアップフォルダへの複写
-            CopyDirectory(copySourcePath, copyDestinatioPath)
+            CopyDirectory(System_Ini_Folder, BackupDDPath & "\ini")
 
         Catch ex As Exception
             MessageBox.Show("iniフォルダの退避処理でエラーが発生しました。 　" & vbCrLf &
@@ -1337,11 +1333,8 @@ Public Class frm_main
 
         Try
 
-            Dim copySourcePath As String = System_Env_Folder
-            Dim copyDestinatioPath As String = BackupDDPath & "\Env"
-
             'Envフォルダの退避先バックアップフォルダへの複写
-            CopyDirectory(copySourcePath, copyDestinatioPath)
+            CopyDirectory(System_Env_Folder, BackupDDPath & "\Env")
 
         Catch ex As Exception
             MessageBox.Show("Envフォルダの退避処理でエラーが発生しました。 　" & vbCrLf &
@@ -1363,12 +1356,10 @@ Public Class frm_main
         '退避元のデータフォルダ
         '退避先のバックアップフォルダのデータフォルダにコピー
         Try
-            Dim copySourcePath As String = System_data_Folder
-                Dim copyDestinatioPath As String = BackupDDPath & "\Data"
 
             'データフォルダの退避先バックアップフォルダへの複写
 
-            CopyDirectory(copySourcePath, copyDestinatioPath)
+            CopyDirectory(System_data_Folder, BackupDDPath & "\Data")
 
         Catch ex As Exception
             MessageBox.Show("データフォルダの退避処理でエラーが発生しました 。　" & vbCrLf &
@@ -1392,11 +1383,8 @@ Public Class frm_main
         Try
 
 
-            Dim copySourcePath As String = System_Log_Folder
-
-                Dim copyDestinatioPath As String = BackupDDPath & "\Log"
             'ログフォルダの退避先バックアップフォルダへの複写
-            CopyDirectory(copySourcePath, copyDestinatioPath)
+            CopyDirectory(System_Log_Folder, BackupDDPath & "\Log")
 
         Catch ex As Exception
             MessageBox.Show("Envフォルダの退避処理でエラーが発生しました。 　" & vbCrLf &
@@ -1420,12 +1408,9 @@ Public Class frm_main
         '文書の保存先ルートフォルダの配下のフォルダとファイルを退避先バックアップフォルダにコピー
 
 
-        Dim copySourcePath As String = StorageRootPath
-            Dim copyDestinatioPath As String = BackupDDPath & "\DocumentRoot"
-
         ProcProgress = "文書データのバックアップ中です。"
 
-        CopyDirectory(copySourcePath, copyDestinatioPath)
+        CopyDirectory(StorageRootPath, BackupDDPath & "\DocumentRoot")
 
         ProcProgress = "文書のバックアップが終了しました。"
 
@@ -1520,9 +1505,7 @@ Public Class frm_main
 
             Dim lifeandeathFilePath = System_Env_Folder & "\" & "lifeAutoBackup.txt"
             Dim PutDataArray As New List(Of String)
-            Dim WstringN As String = Now & "," & "alive"
-
-            PutDataArray.Add(WstringN)
+            PutDataArray.Add(Now & "," & "alive")
 
             Putmasterlist.PutDBlist(lifeandeathFilePath, PutDataArray)
 
@@ -1542,16 +1525,13 @@ Public Class frm_main
     ''' </summary>
     Public Sub Backup_DataBase()
 
-        Dim TableName As String = "tbl_DocRegdb"
-        Get_TableCount(TableName, DocRegDBCount)
+        Get_TableCount("tbl_DocRegdb", DocRegDBCount)
         Export_DocRegDBTable()
 
-        TableName = "tbl_UserAccount"
-        Get_TableCount(TableName, UserAccountCount)
+        Get_TableCount("tbl_UserAccount", UserAccountCount)
         Export_UserAccountTable()
 
-        TableName = "tbl_Log"
-        Get_TableCount(TableName, LogCount)
+        Get_TableCount("tbl_Log", LogCount)
         Export_LogTable()
 
     End Sub
@@ -1654,9 +1634,8 @@ Public Class frm_main
                 'DB接続
                 Con.Open()
                 'SQL文を作成する
-                Dim Sql1 As String = "SELECT * FROM dbo.tbl_DocRegdb"
+                Com.CommandText = "SELECT * FROM dbo.tbl_DocRegdb"
                 CrtCommand = ""
-                Com.CommandText = Sql1
                 'DB登録
                 Com.ExecuteNonQuery()
                 'タイムアウトをSQLServerオブジェクト(Transact-SQLオブジェクト)にコピーする。
@@ -1827,9 +1806,8 @@ Public Class frm_main
                 'DB接続
                 Con.Open()
                 'SQL文を作成する
-                Dim Sql1 As String = "SELECT * FROM dbo.tbl_UserAccount"
+                Com.CommandText = "SELECT * FROM dbo.tbl_UserAccount"
                 CrtCommand = ""
-                Com.CommandText = Sql1
                 'DB登録
                 Com.ExecuteNonQuery()
                 'データ読込
@@ -2003,9 +1981,8 @@ Public Class frm_main
                 Con.Open()
                 'SQL文を作成する
 
-                Dim Sql1 As String = "SELECT * FROM dbo.tbl_Log"
+                Com.CommandText = "SELECT * FROM dbo.tbl_Log"
                 CrtCommand = ""
-                Com.CommandText = Sql1
                 'DB登録
                 Com.ExecuteNonQuery()
                 'データ読込
