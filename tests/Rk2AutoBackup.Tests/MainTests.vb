@@ -43,8 +43,8 @@ Public Class MainTests
     Public Sub Each_pass_of_the_loop_writes_the_liveness_file()
         env.SaveSettings()
         env.StartMain()
-        Assert.True(TestEnv.Pump(Function() File.Exists(Liveness()), 10))
-        Assert.EndsWith(",alive", env.ReadSJis(Liveness()).TrimEnd())
+        ' ファイルは作られてから書かれるので、中身が揃うまで待つ
+        Assert.True(TestEnv.Pump(Function() File.Exists(Liveness()) AndAlso env.ReadSJis(Liveness()).TrimEnd().EndsWith(",alive"), 10))
     End Sub
 
     <Fact>
@@ -109,8 +109,8 @@ Public Class MainTests
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Rk2AutoBackup.exe")
         Using program As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
             Try
-                Assert.True(TestEnv.Pump(Function() File.Exists(Path.Combine(env.EnvFolder, "AutoBackupRestartResponse.csv")), 30))
-                Assert.EndsWith(",AutoBackup Restart", env.ReadSJis(env.EnvFolder, "AutoBackupRestartResponse.csv").TrimEnd())
+                Dim response As String = Path.Combine(env.EnvFolder, "AutoBackupRestartResponse.csv")
+                Assert.True(TestEnv.Pump(Function() File.Exists(response) AndAlso env.ReadSJis(response).TrimEnd().EndsWith(",AutoBackup Restart"), 30))
                 Assert.False(File.Exists(Path.Combine(env.EnvFolder, "AutoBackupRestartRequest.txt")))
                 ' 再起動したプログラムが死活監視ファイルを書き直す
                 Assert.True(TestEnv.Pump(Function() File.Exists(Liveness()), 30))
