@@ -2006,8 +2006,8 @@ Public Class frm_main
                         log_HostName(I) = Dr.Item("log_HostName")
                     End If
 
-                    If Dr.Item("log_HostName").ToString() <> "" Then
-                        log_IPアドレス(I) = Dr.Item("log_HostName")
+                    If Dr.Item("log_IPアドレス").ToString() <> "" Then
+                        log_IPアドレス(I) = Dr.Item("log_IPアドレス")
                     End If
 
                     If Dr.Item("log_文書の種類").ToString() <> "" Then

@@ -18,7 +18,7 @@ Public Class ExportTests
              "2026/12/02 11:00:00	見積書	佐藤花子		2031/03/31	取引先	2000							D:\DocumentRoot\書庫\見積書.pdf	"},
             File.ReadAllLines(dbFolder & "\DocRegDB_Backup.tsv", TestEnv.SJis))
         Assert.Equal({SqlTables.UserAccount(1) & vbTab}, File.ReadAllLines(dbFolder & "\利用者情報テーブルBackup.tsv", TestEnv.SJis))
-        Assert.Equal({"2026/12/01 10:00:00	登録	yamada	PC01	PC01	請求書	請求書.pdf	p1		p3"}, File.ReadAllLines(dbFolder & "\操作ログBackup.tsv", TestEnv.SJis))
+        Assert.Equal({"2026/12/01 10:00:00	登録	yamada	PC01	127.0.0.1	請求書	請求書.pdf	p1		p3"}, File.ReadAllLines(dbFolder & "\操作ログBackup.tsv", TestEnv.SJis))
     End Sub
 
     <Fact>
